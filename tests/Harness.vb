@@ -44,7 +44,7 @@ Friend Module Harness
     End Sub
 
     ''' <summary>The program's main window, its default instance, shown once.</summary>
-    Function Main() As mainForm
+    Function Window() As mainForm
         Dim f = Global.DP50_Utility.My.MyProject.Forms.mainForm
         If Not f.Visible Then f.Show()
         Return f
@@ -57,17 +57,20 @@ Friend Module Harness
         For Each b In buttons
             answers.Enqueue(b)
         Next
-        If answerTimer Is Nothing Then answerTimer = New Timer With {.Interval = 50}
-        answerTimer.Enabled = True
+        If answerTimer Is Nothing Then answerTimer = New Timer With {.Interval = 50, .Enabled = True}
     End Sub
 
     Private Sub answerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
         For Each f As Form In Application.OpenForms
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso answers.Count > 0 Then
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                Dim wanted = answers.Dequeue()
+                ' A box nobody expected gets its first button, so the test fails instead of hanging.
+                Dim wanted = If(answers.Count > 0, answers.Dequeue(), Nothing)
                 For Each c As Control In f.Controls
-                    If TypeOf c Is Button AndAlso c.Text = wanted Then CType(c, Button).PerformClick()
+                    If TypeOf c Is Button AndAlso (wanted Is Nothing OrElse c.Text = wanted) Then
+                        CType(c, Button).PerformClick()
+                        Exit For
+                    End If
                 Next
                 Exit For
             End If
@@ -83,9 +86,26 @@ Friend Module Harness
         End While
     End Sub
 
+    ''' <summary>
+    ''' Sends through the program while this reply is written to the module's end of the line
+    ''' during its wait, so the program reads it as the module's answer.
+    ''' </summary>
+    Function WithReply(ByVal reply As String, ByVal send As Func(Of String)) As String
+        Dim once As New Timer With {.Interval = 30}
+        AddHandler once.Tick, Sub()
+                                  once.Stop()
+                                  Using line As New IO.FileStream("module", IO.FileMode.Open, IO.FileAccess.Write)
+                                      Dim bytes = Global.System.Text.Encoding.ASCII.GetBytes(reply & vbCr)
+                                      line.Write(bytes, 0, bytes.Length)
+                                  End Using
+                              End Sub
+        once.Start()
+        Return send()
+    End Function
+
     ''' <summary>Connects the main window to the module at this address through Connect.</summary>
     Function Connect(Optional ByVal address As Integer = 1) As mainForm
-        Dim f = Main()
+        Dim f = Window()
         If f.btnConnect.Text = "Disconnect" Then
             Answer("No")
             f.btnConnect.PerformClick()
