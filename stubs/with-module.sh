@@ -15,7 +15,7 @@ dotnet build -v q -nologo "$here/DP50Module/DP50Module.vbproj"
 export MONO_IOMAP=all MONO_REGISTRY_PATH="$work/registry" LD_PRELOAD="$work/ptyserial.so"
 socat pty,raw,echo=0,link="$work/COM5" pty,raw,echo=0,link="$work/module" &
 pids=$!
-trap 'kill $pids 2>/dev/null || true' EXIT
+trap 'kill $pids 2>/dev/null; rm -rf "$work"' EXIT
 until [ -e "$work/COM5" ] && [ -e "$work/module" ]; do sleep 0.1; done
 mono "$here/DP50Module/bin/Debug/net48/DP50Module.exe" "$work/module" COM5 "${DP50_ADDRESS:-1}" "${DP50_INPUT:-12}" &
 pids="$pids $!"
