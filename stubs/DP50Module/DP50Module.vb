@@ -21,13 +21,13 @@ Module DP50Module
         PutSingles(&H238, 1, 0, 0)                               ' span, zero, bias
         saved = regs.Clone()
 
-        Dim key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("HARDWARE\DEVICEMAP\SERIALCOMM")
-        key.SetValue("\Device\DP50Module" & args(1), args(1))
-        key.Close()
-
         Dim port As New IO.Ports.SerialPort(args(0), 57600)
         port.NewLine = vbCr
         port.Open()
+        ' Registered once it listens, so the program finds it ready.
+        Dim key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("HARDWARE\DEVICEMAP\SERIALCOMM")
+        key.SetValue("\Device\DP50Module" & args(1), args(1))
+        key.Close()
         Do
             Dim reply = Answer(port.ReadLine())
             If reply IsNot Nothing Then port.Write(reply & vbCr)
