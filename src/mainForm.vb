@@ -1035,6 +1035,7 @@ Public Class mainForm
         Dim ab As New aboutForm
 
         ab.ShowDialog()
+        ab.Dispose()
     End Sub
 
 End Class
