@@ -103,6 +103,31 @@ Friend Module Harness
         Return send()
     End Function
 
+    ''' <summary>
+    ''' Clicks this button, and while the modal form it opens is shown, runs these checks on it; the
+    ''' form is closed after them if they left it open.
+    ''' </summary>
+    Sub WhileOpen(Of T As Form)(ByVal opener As Button, ByVal checks As Action(Of T))
+        Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Dim once As New Timer With {.Interval = 50}
+        AddHandler once.Tick, Sub()
+                                  ' Mono makes the form visible before its Load ends; the checks wait until Shown is raised.
+                                  Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) CBool(GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(x)))
+                                  If f Is Nothing Then Return
+                                  once.Stop()
+                                  Try
+                                      checks(f)
+                                  Catch ex As Exception
+                                      failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                  End Try
+                                  If f.Visible Then f.Close()
+                              End Sub
+        once.Start()
+        opener.PerformClick()
+        once.Dispose()
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
     ''' <summary>Connects the main window to the module at this address through Connect.</summary>
     Function Connect(Optional ByVal address As Integer = 1) As mainForm
         Dim f = Window()
