@@ -584,6 +584,8 @@ Public Class mainForm
         Dim rkey As Microsoft.Win32.RegistryKey
         Dim k As String
         rkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("HARDWARE\\DEVICEMAP\\SERIALCOMM")
+        ' The key is absent on a machine with no serial ports; the list then stays empty.
+        If rkey Is Nothing Then Exit Sub
 
         For Each k In rkey.GetValueNames
 

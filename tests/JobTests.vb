@@ -29,6 +29,34 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub StartsWithNoPortsWhenNoneIsRegistered()
+        OnUi(Sub()
+                 ' The key name as the program spells it; Mono caches each spelling on its own.
+                 Const name = "HARDWARE\\DEVICEMAP\\SERIALCOMM"
+                 Dim machine = Microsoft.Win32.Registry.LocalMachine
+                 Dim ports = machine.OpenSubKey(name)
+                 Dim values = ports.GetValueNames().ToDictionary(Function(n) n, Function(n) ports.GetValue(n))
+                 machine.DeleteSubKeyTree(name)
+                 Dim failure As Exception = Nothing
+                 Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = e.Exception
+                 AddHandler Application.ThreadException, onFailure
+                 Try
+                     Using f As New mainForm
+                         f.Show()
+                         Assert.Null(failure)
+                         Assert.Empty(f.cbxComPort.Items)
+                     End Using
+                 Finally
+                     RemoveHandler Application.ThreadException, onFailure
+                     ports = machine.CreateSubKey(name)
+                     For Each v In values
+                         ports.SetValue(v.Key, v.Value)
+                     Next
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Sub ReadShowsTheSettingTheModuleHolds()
         OnUi(Sub()
                  Dim f = Connect()
