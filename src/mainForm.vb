@@ -758,10 +758,19 @@ Public Class mainForm
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         If MsgBox("Do you want to save this calibration to the module?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
+        ' Polling pauses so no tick takes the save's reply during its wait.
+        If btnRefresh.Text = "Stop" AndAlso chkAuto.Checked = True Then
+            tmrAuto.Enabled = False
+        End If
+
         If SaveRegister() Then
             ShowStatus("Save succeed")
         Else
             ShowStatus("Save faile")
+        End If
+
+        If btnRefresh.Text = "Stop" AndAlso chkAuto.Checked = True Then
+            tmrAuto.Enabled = True
         End If
     End Sub
 
