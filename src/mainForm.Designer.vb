@@ -66,7 +66,7 @@ Partial Class mainForm
         Me.tmrDelay = New System.Windows.Forms.Timer(Me.components)
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.txtStatus = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.tmrTimeOut = New System.Windows.Forms.Timer(Me.components)
         Me.Label13 = New System.Windows.Forms.Label()
         Me.cbxComPort = New System.Windows.Forms.ComboBox()
         Me.Label14 = New System.Windows.Forms.Label()
@@ -480,7 +480,7 @@ Partial Class mainForm
         Me.txtStatus.Text = "00000000"
         Me.txtStatus.Visible = False
         '
-        'Timer1
+        'tmrTimeOut
         '
         '
         'Label13
@@ -585,7 +585,7 @@ Partial Class mainForm
     Friend WithEvents tmrDelay As System.Windows.Forms.Timer
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents txtStatus As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents tmrTimeOut As System.Windows.Forms.Timer
     Friend WithEvents grpCal As System.Windows.Forms.GroupBox
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents chkCal As System.Windows.Forms.CheckBox

@@ -316,16 +316,16 @@ Public Class mainForm
                 ' -1 waits for 100 ms of silence, 0 does not wait, and any other value is the wait
                 ' in ms.
                 If intTmOut = -1 Then
-                    Timer1.Interval = 100
+                    tmrTimeOut.Interval = 100
                     timeOutFlag = False
-                    Timer1.Enabled = True
+                    tmrTimeOut.Enabled = True
                 ElseIf intTmOut = 0 Then
                     timeOutFlag = True
-                    Timer1.Enabled = False
+                    tmrTimeOut.Enabled = False
                 Else
-                    Timer1.Interval = intTmOut
+                    tmrTimeOut.Interval = intTmOut
                     timeOutFlag = False
-                    Timer1.Enabled = True
+                    tmrTimeOut.Enabled = True
                 End If
 
                 'Loop
@@ -334,25 +334,25 @@ Public Class mainForm
                     strBuf = serPort.ReadExisting()
                     strAll = strAll & strBuf
 
-                    ' Timer1 measures silence, not total time. Each chunk that arrives stops it,
+                    ' tmrTimeOut measures silence, not total time. Each chunk that arrives stops it,
                     ' and the next empty read restarts it with a full interval.
                     If strBuf = "" Then
-                        Timer1.Enabled = True
+                        tmrTimeOut.Enabled = True
                     Else
-                        Timer1.Enabled = False
+                        tmrTimeOut.Enabled = False
                     End If
 
                     'chack device end character is exist
                     If strBuf.EndsWith(strETX) Then
                         Exit While
                     End If
-                    ' Timer1 is a Forms timer, so its Tick only runs while messages are pumped
+                    ' tmrTimeOut is a Forms timer, so its Tick only runs while messages are pumped
                     ' here; without DoEvents timeOutFlag would never be set. Other handlers,
                     ' including tmrAuto's tick and text edits, can run during this wait.
                     Application.DoEvents()
                 End While
 
-                Timer1.Enabled = False
+                tmrTimeOut.Enabled = False
 
                 ' Err.Raise lands in the Catch below, so every error path returns "".
                 If timeOutFlag = True AndAlso intTmOut <> 0 Then
@@ -430,11 +430,11 @@ Public Class mainForm
 
                 If intTmOut = 0 Then
                     timeOutFlag = True
-                    Timer1.Enabled = False
+                    tmrTimeOut.Enabled = False
                 Else
-                    Timer1.Interval = intTmOut
+                    tmrTimeOut.Interval = intTmOut
                     timeOutFlag = False
-                    Timer1.Enabled = True
+                    tmrTimeOut.Enabled = True
                 End If
 
                 'Loop
@@ -444,9 +444,9 @@ Public Class mainForm
                     strAll = strAll & strBuf
 
                     If strBuf = "" Then
-                        Timer1.Enabled = True
+                        tmrTimeOut.Enabled = True
                     Else
-                        Timer1.Enabled = False
+                        tmrTimeOut.Enabled = False
                     End If
 
                     'chack device end character is exist
@@ -456,7 +456,7 @@ Public Class mainForm
                     Application.DoEvents()
                 End While
 
-                Timer1.Enabled = False
+                tmrTimeOut.Enabled = False
 
                 If timeOutFlag = True AndAlso intTmOut <> 0 Then
                     'over time then raise error
@@ -494,7 +494,7 @@ Public Class mainForm
         tmrDelay.Enabled = True
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+    Private Sub tmrTimeOut_Tick(sender As Object, e As EventArgs) Handles tmrTimeOut.Tick
         timeOutFlag = True
 
     End Sub
