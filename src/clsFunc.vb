@@ -3,13 +3,13 @@ Public Class clsFunc
     Public Shared Function CheckSum(ByVal strInput As String) As String
 
         Dim bytSum As Integer
-        Dim dblInt As Integer
+        Dim intTotal As Integer
         Dim intLenOfStr As Integer
 
         Dim strTemp As String
         Dim intI As Integer
 
-        dblInt = 0
+        intTotal = 0
         'CheckSum为偶数
         If strInput.Length Mod 2 = 1 Then
             strInput = "0" & strInput
@@ -19,11 +19,11 @@ Public Class clsFunc
 
         For intI = 1 To intLenOfStr
             bytSum = Convert.ToInt32(strInput.Substring((intI - 1) * 2, 2), 16)
-            dblInt = bytSum + dblInt
+            intTotal = bytSum + intTotal
 
         Next
         '求从低字节到高字节的和的补码
-        bytSum = (Not dblInt) + 1
+        bytSum = (Not intTotal) + 1
 
         strTemp = Convert.ToString(bytSum, 2)
         strTemp = strTemp.PadLeft(8, "0"c)
@@ -95,11 +95,11 @@ Public Class clsFunc
     Public Shared Function HexToSng(ByVal hexValue As String) As Single
         Try
             Dim byteArray(3) As Byte '保存10进制值
-            Dim hexValueLength As Int32 = 0 ' 传入的16进制串的索引
+            Dim hexValueIndex As Int32 = 0 ' 传入的16进制串的索引
             Dim byteArrayIndex As Int32 = 0 '用于保存10进制值的索引
 
-            For hexValueLength = 0 To hexValue.Length - 1 Step 2
-                byteArray(byteArrayIndex) = [Byte].Parse(hexValue(hexValueLength) & hexValue(hexValueLength + 1), Globalization.NumberStyles.HexNumber)
+            For hexValueIndex = 0 To hexValue.Length - 1 Step 2
+                byteArray(byteArrayIndex) = [Byte].Parse(hexValue(hexValueIndex) & hexValue(hexValueIndex + 1), Globalization.NumberStyles.HexNumber)
                 byteArrayIndex += 1
             Next
             ' The hex text holds the most significant byte first, and BitConverter reads in
@@ -157,9 +157,9 @@ Public Class clsFunc
     End Function
 
     '将一个uShort转化为16进制字符串，
-    Public Shared Function UShotToHex(ByVal ushotVal As UShort) As String
+    Public Shared Function UShortToHex(ByVal ushortVal As UShort) As String
         Dim strTemp As String
-        strTemp = Convert.ToString(ushotVal, 16)
+        strTemp = Convert.ToString(ushortVal, 16)
         strTemp = strTemp.ToUpper
         strTemp = strTemp.PadLeft(4, "0")
         Return strTemp

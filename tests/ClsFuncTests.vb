@@ -35,6 +35,6 @@ Public Class ClsFuncTests
         Assert.Equal("000A", clsFunc.IntToHex(10, 4))
         Assert.Equal("FFFFFFFF", clsFunc.IntToHex(-1, 2))
         Assert.Equal("0A", clsFunc.bytToHex(10))
-        Assert.Equal("00FF", clsFunc.UShotToHex(255))
+        Assert.Equal("00FF", clsFunc.UShortToHex(255))
     End Sub
 End Class
