@@ -31,7 +31,7 @@ Public Class clsFunc
         ' last 8 keeps only the low byte. For example, bytes 01 02 sum to 3 and give "FD". A sum
         ' of 0 gives "0", which the padding makes long enough to cut.
         bytSum = Convert.ToByte(strTemp.Substring(strTemp.Length - 8), 2)
-        Return Convert.ToString(Hex(bytSum)).PadLeft(2, "0")
+        Return Hex(bytSum).PadLeft(2, "0")
     End Function
 
     '测试校验值
@@ -80,15 +80,11 @@ Public Class clsFunc
     End Function
 
     Private Shared Function Split(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As String
-        Dim strRe As String
-        strRe = hexValue.Substring(Start * 2, Length * 2)
-        Return strRe
+        Return hexValue.Substring(Start * 2, Length * 2)
     End Function
 
     Public Shared Function HexSubSng(ByVal hexValue As String, ByVal Start As Integer, ByVal Length As Integer) As Single
-        Dim sngtemp As Single
-        sngtemp = HexToSng(Split(hexValue, Start, Length))
-        Return sngtemp
+        Return HexToSng(Split(hexValue, Start, Length))
     End Function
 
 
