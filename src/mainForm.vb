@@ -117,7 +117,7 @@ Public Class mainForm
     ''' and 2 "TC Type R" gives 1. This must stay the inverse of SetAITypeCombo and match the item
     ''' list.
     ''' </summary>
-    Private Function GetAITypeCombo() As Object
+    Private Function GetAITypeCombo() As Short
         Dim outdata As Short = 0
 
         outdata = cbxAiType.SelectedIndex
@@ -177,7 +177,7 @@ Public Class mainForm
         If portResult <> "" Then
             ' Set before the ranges are filled so their formats use the module's point count.
             ' numPoint allows 0 to 3, matching the four entries of numPointList.
-            numPoint.Value = CInt(clsFunc.HexSubShort(portResult, 0, 1))
+            numPoint.Value = clsFunc.HexSubShort(portResult, 0, 1)
             Dim aiTypeVal As Byte = 0
             aiTypeVal = clsFunc.HexSubShort(portResult, 1, 1)
             ' Must run before the ranges are filled. Selecting the type loads default ranges, and
@@ -215,7 +215,7 @@ Public Class mainForm
         strData = "02200014"
         strData += clsFunc.bytToHex(numPoint.Value)
         Dim aiType As Short = 0
-        aiType = CShort(GetAITypeCombo)
+        aiType = GetAITypeCombo()
         strData += clsFunc.bytToHex(aiType)
         ' Fills the gap between the type and the first single, which ReadRegister reads at offset
         ' 4.
@@ -274,28 +274,28 @@ Public Class mainForm
 
             If intStation <> -1 Then
                 If strType = "R" Then
-                    strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & "RREG" & strOut
+                    strOut = "#" & Hex(intStation).PadLeft(2, "0") & "RREG" & strOut
                 ElseIf strType = "W" Then
-                    strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & "WREG" & strOut & clsFunc.CheckSum(strOut)
+                    strOut = "#" & Hex(intStation).PadLeft(2, "0") & "WREG" & strOut & clsFunc.CheckSum(strOut)
                 Else
                     ' Any other type passes a ready command. When it starts with "W", the checksum
                     ' covers only the text after its first four characters.
                     If strOut.Substring(0, 1) = "W" Then
-                        strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & strOut & clsFunc.CheckSum(strOut.Substring(4))
+                        strOut = "#" & Hex(intStation).PadLeft(2, "0") & strOut & clsFunc.CheckSum(strOut.Substring(4))
                     Else
-                        strOut = "#" & Hex(intStation).ToString.PadLeft(2, "0") & strOut
+                        strOut = "#" & Hex(intStation).PadLeft(2, "0") & strOut
                     End If
                 End If
             Else
                 If strType = "R" Then
-                    strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & "RREG" & strOut
+                    strOut = "#" & Hex(255).PadLeft(2, "0") & "RREG" & strOut
                 ElseIf strType = "W" Then
-                    strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & "WREG" & strOut & clsFunc.CheckSum(strOut)
+                    strOut = "#" & Hex(255).PadLeft(2, "0") & "WREG" & strOut & clsFunc.CheckSum(strOut)
                 Else
                     If strOut.Substring(0, 1) = "W" Then
-                        strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & strOut & clsFunc.CheckSum(strOut.Substring(4))
+                        strOut = "#" & Hex(255).PadLeft(2, "0") & strOut & clsFunc.CheckSum(strOut.Substring(4))
                     Else
-                        strOut = "#" & Hex(255).ToString.PadLeft(2, "0") & strOut
+                        strOut = "#" & Hex(255).PadLeft(2, "0") & strOut
                     End If
                 End If
             End If
